@@ -1,0 +1,51 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents DiaryCal As System.Windows.Forms.MonthCalendar
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents btnRefreshCal As System.Windows.Forms.Button
+    Friend WithEvents btnTime As System.Windows.Forms.Button
+    Friend WithEvents lblDate As System.Windows.Forms.Label
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents DiaryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents fontsList As System.Windows.Forms.ComboBox
+    Friend WithEvents fontSize As System.Windows.Forms.ComboBox
+    Friend WithEvents OptionsMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FutureDatesMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ChangeFontMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SettingsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ResetMyDiaryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutMyDiaryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblOpInfo As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents CareBearsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CutePugToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents NoneToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents FontDialog1 As System.Windows.Forms.FontDialog
+    Friend WithEvents HideFontTimer As System.Windows.Forms.Timer
+    Friend WithEvents OtherSkinMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OtherCapDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents ResetPasswordToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LockToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SyncToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SyncNowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SyncOnExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContentsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txtTitle As System.Windows.Forms.TextBox
+    Friend WithEvents MyLifeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SystemToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BackupToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RestoreToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CheckForUpdatesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txtBlog As System.Windows.Forms.RichTextBox
+    Friend WithEvents ModeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RightClickMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents menuNavBtns As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ppmenuToday As System.Windows.Forms.ToolStripMenuItem
+End Class
