@@ -353,11 +353,11 @@ Partial Public Class Form1
         lblDate.Location = New Point((Me.Width / 2) - (lblDate.Width / 2), lblDate.Location.Y)
     End Sub
 
-    Private Sub navNextBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles navNextBtn.Click
+    Private Sub navNextBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles navNextBtn.Click, btnNBlog.Click
         NavNextBlog_Click(sender, e)
     End Sub
 
-    Private Sub navPrevBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles navPrevBtn.Click
+    Private Sub navPrevBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles navPrevBtn.Click, btnPBlog.Click
         NavPrevBlog_Click(sender, e)
     End Sub
 
@@ -381,19 +381,19 @@ Partial Public Class Form1
         navPanel.Location = New Point((Me.Width / 2) - (navPanel.Width / 2), (Me.Height / 2) - (navPanel.Height / 2))
     End Sub
 
-    Private Sub navPrevBtn_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles navPrevBtn.MouseDown
+    Private Sub navPrevBtn_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles navPrevBtn.MouseDown, btnPBlog.MouseDown
         navTimer.Start()
     End Sub
 
-    Private Sub navPrevBtn_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles navPrevBtn.MouseUp
+    Private Sub navPrevBtn_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles navPrevBtn.MouseUp, btnPBlog.MouseUp
         navTimer.Stop()
     End Sub
 
-    Private Sub navNextBtn_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles navNextBtn.MouseDown
+    Private Sub navNextBtn_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles navNextBtn.MouseDown, btnNBlog.MouseDown
         navTimer.Start()
     End Sub
 
-    Private Sub navNextBtn_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles navNextBtn.MouseUp
+    Private Sub navNextBtn_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles navNextBtn.MouseUp, btnNBlog.MouseUp
         navTimer.Stop()
     End Sub
 
@@ -447,7 +447,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub btnFind_Click_1(sender As System.Object, e As System.EventArgs) Handles btnFind.Click
+    Private Sub btnFind_Click_1(sender As System.Object, e As System.EventArgs) Handles btnFind.Click, FindToolStripMenuItem.Click, PopupMenu_Find.Click
         findDialog.Show()
         findDialog.txtSearch.Focus()
     End Sub

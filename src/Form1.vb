@@ -51,7 +51,7 @@ Partial Public Class Form1
     Private dateChanged As Boolean = True
 
     'Application root
-    Private ReadOnly app_root As String = Application.ExecutablePath.Substring(0, 3)
+    Private ReadOnly app_root As String = Path.GetPathRoot(Application.ExecutablePath)
 
     Private db As DatabaseConnection
 

@@ -1,0 +1,161 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports myDiary
+
+'Drives the program as a user does: forms, menu items and the modal windows they open.
+Friend Module Ui
+
+    'Runs a test on a thread of its own, so that it gets its own default form instances (Form1, Sync...)
+    Sub OnUiThread(ByVal body As Action)
+        Dim failure As Exception = Nothing
+        Dim worker As New Thread(Sub()
+                                     Try
+                                         body()
+                                     Catch ex As Exception
+                                         failure = ex
+                                     Finally
+                                         For Each open As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                             open.Dispose()
+                                         Next
+                                     End Try
+                                 End Sub)
+        worker.SetApartmentState(ApartmentState.STA)
+        worker.Start()
+        worker.Join()
+        If failure IsNot Nothing Then Throw New Exception(failure.ToString())
+    End Sub
+
+    'Runs action and answers, in order, the modal windows it opens: a button's text, or an action on the window.
+    'Returns the text of each window answered (a message box's message).
+    Function Answer(ByVal action As Action, ByVal ParamArray answers() As Object) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim pending As New Queue(Of Object)(answers)
+        Dim acted As New List(Of Form)
+        Dim ticker As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler ticker.Tick, Sub()
+                                    acted.RemoveAll(Function(f) Not f.Visible)
+                                    Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                                    If top Is Nothing OrElse acted.Contains(top) OrElse pending.Count = 0 Then Return
+                                    acted.Add(top)
+                                    Dim message As FieldInfo = top.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                    seen.Add(If(message Is Nothing, top.Text, CStr(message.GetValue(top))))
+                                    Dim reply As Object = pending.Dequeue()
+                                    If TypeOf reply Is String Then Click(top, CStr(reply)) Else CType(reply, Action(Of Form))(top)
+                                End Sub
+        ticker.Start()
+        Try
+            action()
+        Finally
+            ticker.Dispose()
+        End Try
+        Assert.Empty(pending)
+        Return seen
+    End Function
+
+    'Clicks the button of a window whose text (without its access key) is text
+    Sub Click(ByVal window As Control, ByVal text As String)
+        Find(Of Button)(window, Function(b) b.Text.Replace("&", "") = text).PerformClick()
+    End Sub
+
+    Function Find(Of T As Control)(ByVal parent As Control, ByVal match As Func(Of T, Boolean)) As T
+        For Each child As Control In parent.Controls
+            If TypeOf child Is T AndAlso match(CType(child, T)) Then Return CType(child, T)
+            Dim inner As T = Find(child, match)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
+    'Answers a file dialog with a path
+    Function ChooseFile(ByVal path As String) As Action(Of Form)
+        Return Sub(dialog)
+                   Find(Of ComboBox)(dialog, Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                   Click(dialog, If(Find(Of Button)(dialog, Function(b) b.Text.Replace("&", "") = "Save") Is Nothing, "Open", "Save"))
+               End Sub
+    End Function
+
+    'Fills the password dialog (passworddialog) and presses OK
+    Function TypePasswords(ByVal first As String, ByVal second As String) As Action(Of Form)
+        Return Sub(dialog)
+                   Dim passwords As passworddialog = CType(dialog, passworddialog)
+                   passwords.txtpsswd1.Text = first
+                   passwords.txtpsswd2.Text = second
+                   passwords.OK_Button.PerformClick()
+               End Sub
+    End Function
+
+    'Raises a control's event as Windows Forms does, e.g. Raise(txtBlog, "LostFocus", EventArgs.Empty)
+    Sub Raise(ByVal target As Control, ByVal name As String, ByVal args As EventArgs)
+        Dim handler As MethodInfo = Nothing
+        Dim type As Type = target.GetType()
+        While handler Is Nothing
+            handler = type.GetMethod("On" & name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
+            type = type.BaseType
+        End While
+        handler.Invoke(target, {args})
+    End Sub
+End Module
+
+'The diary's data folder as the program names it (MONO_IOMAP=all turns its backslashes into /)
+Friend Module Diary
+    Public ReadOnly DataFolder As String = "/myDiary/Data"
+
+    'A new start of the program: the main form as My.Application opens it
+    Function Start() As Form1
+        Dim main As Form1 = Global.myDiary.My.MyProject.Forms.Form1
+        main.Show()
+        Application.DoEvents()
+        Return main
+    End Function
+
+    Sub Login(ByVal main As Form1, ByVal password As String)
+        main.txtPsswd.Text = password
+        Raise(main.txtPsswd, "KeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
+    End Sub
+
+    'An empty diary's first start, where a new user sets the password
+    Function NewUser(Optional ByVal password As String = "secret") As Form1
+        If Directory.Exists("/myDiary") Then Directory.Delete("/myDiary", True)
+        Dim main As Form1 = Start()
+        Answer(Sub() Login(main, password), "Yes")
+        Assert.Equal("Verified!", main.lblPsswdIntro.Text)
+        Return main
+    End Function
+
+    'Exit (answered Yes), then the next start
+    Function Restart(ByVal main As Form1) As Form1
+        Answer(Sub() main.ExitToolStripMenuItem.PerformClick(), "Yes")
+        Return Start()
+    End Function
+
+    'Picks a date on the calendar, then writes the entry and leaves the page, as a user does
+    Sub Write(ByVal main As Form1, ByVal day As Date, ByVal title As String, ByVal text As String)
+        main.DiaryCal.SetDate(day)
+        main.txtTitle.Text = title
+        Raise(main.txtTitle, "LostFocus", EventArgs.Empty)
+        Raise(main.txtBlog, "KeyPress", New KeyPressEventArgs("x"c))
+        main.txtBlog.Text = text
+        Raise(main.txtBlog, "LostFocus", EventArgs.Empty)
+    End Sub
+End Module
+
+'Keeps a diary that was in /myDiary before the tests, and puts it back after them
+Public Class DataGuard
+    Implements IDisposable
+    Private Const Kept As String = "/myDiary.before-tests"
+
+    Public Sub New()
+        If Directory.Exists("/myDiary") And Not Directory.Exists(Kept) Then Directory.Move("/myDiary", Kept)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Directory.Exists("/myDiary") Then Directory.Delete("/myDiary", True)
+        If Directory.Exists(Kept) Then Directory.Move(Kept, "/myDiary")
+    End Sub
+End Class
+
+<CollectionDefinition("diary")>
+Public Class DiaryCollection
+    Implements ICollectionFixture(Of DataGuard)
+End Class
