@@ -6,23 +6,39 @@ Imports myDiary
 'Drives the program as a user does: forms, menu items and the modal windows they open.
 Friend Module Ui
 
-    'Runs a test on a thread of its own, so that it gets its own default form instances (Form1, Sync...)
-    Sub OnUiThread(ByVal body As Action)
-        Dim failure As Exception = Nothing
+    'Every test runs on one UI thread, as the program does; the forms a test leaves open are disposed
+    'after it, so that the next one gets new default instances (Form1, Sync...)
+    Private ReadOnly work As New Concurrent.BlockingCollection(Of Action)
+    Private ReadOnly uiThread As Thread = StartUiThread()
+
+    Private Function StartUiThread() As Thread
         Dim worker As New Thread(Sub()
-                                     Try
-                                         body()
-                                     Catch ex As Exception
-                                         failure = ex
-                                     Finally
-                                         For Each open As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                             open.Dispose()
-                                         Next
-                                     End Try
+                                     For Each item As Action In work.GetConsumingEnumerable()
+                                         item()
+                                     Next
                                  End Sub)
+        worker.IsBackground = True
         worker.SetApartmentState(ApartmentState.STA)
         worker.Start()
-        worker.Join()
+        Return worker
+    End Function
+
+    Sub OnUiThread(ByVal body As Action)
+        Dim failure As Exception = Nothing
+        Dim finished As New ManualResetEventSlim()
+        work.Add(Sub()
+                     Try
+                         body()
+                     Catch ex As Exception
+                         failure = ex
+                     Finally
+                         For Each open As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                             open.Dispose()
+                         Next
+                         finished.Set()
+                     End Try
+                 End Sub)
+        finished.Wait()
         If failure IsNot Nothing Then Throw New Exception(failure.ToString())
     End Sub
 
