@@ -453,7 +453,7 @@ Partial Public Class Form1
                         numOfMatches = 0
                     End If
                 Case Is = "Current Month"
-                    Dim monthNum As Integer = lblDate.Text.Split("/")(0)
+                    Dim monthNum As String = lblDate.Text.Split("/")(0)
                     Dim yearNum As Integer = lblDate.Text.Split("/")(2)
                     Dim data(1) As String
                     db.execute("delete from Search_Table")

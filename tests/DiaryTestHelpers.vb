@@ -102,7 +102,7 @@ Friend Module Ui
     End Function
 
     'Raises a control's event as Windows Forms does, e.g. Raise(txtBlog, "LostFocus", EventArgs.Empty)
-    Sub Raise(ByVal target As Control, ByVal name As String, ByVal args As EventArgs)
+    Sub Raise(ByVal target As Object, ByVal name As String, ByVal args As EventArgs)
         Dim handler As MethodInfo = Nothing
         Dim type As Type = target.GetType()
         While handler Is Nothing
