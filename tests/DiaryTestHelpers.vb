@@ -47,17 +47,20 @@ Friend Module Ui
     Function Answer(ByVal action As Action, ByVal ParamArray answers() As Object) As List(Of String)
         Dim seen As New List(Of String)
         Dim pending As New Queue(Of Object)(answers)
-        Dim acted As New List(Of Form)
+        Dim acted As Form = Nothing
         Dim ticker As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler ticker.Tick, Sub()
-                                    acted.RemoveAll(Function(f) Not f.Visible)
+                                    If acted IsNot Nothing AndAlso Not acted.Visible Then acted = Nothing
                                     Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
-                                    If top Is Nothing OrElse acted.Contains(top) OrElse pending.Count = 0 Then Return
-                                    acted.Add(top)
+                                    If top Is Nothing OrElse top Is acted OrElse pending.Count = 0 Then Return
+                                    acted = top
                                     Dim message As FieldInfo = top.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                     seen.Add(If(message Is Nothing, top.Text, CStr(message.GetValue(top))))
                                     Dim reply As Object = pending.Dequeue()
-                                    If TypeOf reply Is String Then Click(top, CStr(reply)) Else CType(reply, Action(Of Form))(top)
+                                    'Answered from the message loop, not inside Tick, so that a window the answer opens is answered too
+                                    top.BeginInvoke(Sub()
+                                                        If TypeOf reply Is String Then Click(top, CStr(reply)) Else CType(reply, Action(Of Form))(top)
+                                                    End Sub)
                                 End Sub
         ticker.Start()
         Try
