@@ -188,8 +188,8 @@ Partial Public Class Form1
         ' An empty path returns an empty string.
         If path <> "" Then
             Dim backslashLoc As Integer
-            backslashLoc = path.LastIndexOf("\")
-            ' Keeps the file name after the last backslash and drops the last 4 characters, e.g.
+            backslashLoc = path.LastIndexOfAny({"\"c, "/"c})
+            ' Keeps the file name after the last backslash (a slash under Mono) and drops the last 4 characters, e.g.
             ' "...\Blogs\12_25_2010.blg" gives "12_25_2010".
             blogDateString = path.Substring(backslashLoc + 1, path.Length - (backslashLoc + 5))
             blogDateString = blogDateString.Replace("_", "/")

@@ -77,7 +77,7 @@ Partial Public Class Form1
                     db.execute(String.Format("insert into blogs(title, entry," + _
                                              " date_created, last_modified)" + _
                                              " values (""{0}"", ""{1}"", '{2}', '{3}')", _
-                                             enQuote(blogTitle), enQuote(CStr(enQuote(entryString))), getBlogDate((f)), My.Computer.FileSystem.GetFileInfo(f).LastWriteTime.ToString))
+                                             enQuote(blogTitle), enQuote(entryString), getBlogDate((f)), My.Computer.FileSystem.GetFileInfo(f).LastWriteTime.ToString))
                     Loader.initProg.Value += 1
                     Loader.Refresh()
                 Next

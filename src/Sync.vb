@@ -31,6 +31,8 @@ Public Class Sync
         Dim gsFileName As String 'Blog filename
         Dim gsDisplayName As String 'Readable version of 'full string' name
         Dim gsLinuxDir As String = "C:\myDiary\Blogs"
+        'Made full here, as CombinePath below does on Windows but Mono's My.Computer.FileSystem does not
+        gsLinuxDir = IO.Path.GetFullPath(gsLinuxDir)
         Dim gsSource As String 'Place to copy from
         Dim gsDestn As String 'Place to copy to
         Dim giCount As Integer 'How many files are different

@@ -6,8 +6,8 @@ Imports myDiary
 'Drives the program as a user does: forms, menu items and the modal windows they open.
 Friend Module Ui
 
-    'Every test runs on one UI thread, as the program does; the forms a test leaves open are disposed
-    'after it, so that the next one gets new default instances (Form1, Sync...)
+    'Every test runs on one UI thread, as the program does; the forms a test leaves are disposed after it,
+    'so that the next one gets new default instances (Form1, Sync...)
     Private ReadOnly work As New Concurrent.BlockingCollection(Of Action)
     Private ReadOnly uiThread As Thread = StartUiThread()
 
@@ -34,6 +34,10 @@ Friend Module Ui
                      Finally
                          For Each open As Form In Application.OpenForms.Cast(Of Form).ToArray()
                              open.Dispose()
+                         Next
+                         Dim defaults As Object = Global.myDiary.My.MyProject.Forms
+                         For Each instance As PropertyInfo In defaults.GetType().GetProperties().Where(Function(p) GetType(Form).IsAssignableFrom(p.PropertyType))
+                             instance.SetValue(defaults, Nothing)
                          Next
                          finished.Set()
                      End Try
