@@ -82,6 +82,8 @@ Partial Public Class Form1
                         End If
                         Loader.initProg.Value += 1
                     Next
+                    'An updated date's picture rows were deleted and added again; Backup reads them by rowid
+                    renumberRows("blog_images", "Temp_Images")
                     MsgBox("Restore completed successfully!" & vbNewLine & "note: Your password and settings have not been affected.", MsgBoxStyle.Information)
                     LoadBoldDates()
                     readBlog(lblDate.Text)

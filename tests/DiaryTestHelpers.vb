@@ -52,14 +52,20 @@ Friend Module Ui
         Dim seen As New List(Of String)
         Dim pending As New Queue(Of Object)(answers)
         Dim acted As Form = Nothing
+        Dim unexpected As New List(Of String)
         Dim ticker As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler ticker.Tick, Sub()
                                     If acted IsNot Nothing AndAlso Not acted.Visible Then acted = Nothing
                                     Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
-                                    If top Is Nothing OrElse top Is acted OrElse pending.Count = 0 Then Return
+                                    If top Is Nothing OrElse top Is acted Then Return
                                     acted = top
                                     Dim message As FieldInfo = top.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                     seen.Add(If(message Is Nothing, top.Text, CStr(message.GetValue(top))))
+                                    If pending.Count = 0 Then 'a window that the test did not expect is closed, and fails it
+                                        unexpected.Add(seen.Last())
+                                        top.BeginInvoke(Sub() top.Close())
+                                        Return
+                                    End If
                                     Dim reply As Object = pending.Dequeue()
                                     'Answered from the message loop, not inside Tick, so that a window the answer opens is answered too
                                     top.BeginInvoke(Sub()
@@ -73,6 +79,7 @@ Friend Module Ui
             ticker.Dispose()
         End Try
         Assert.Empty(pending)
+        Assert.Empty(unexpected)
         Return seen
     End Function
 
