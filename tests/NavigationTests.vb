@@ -28,6 +28,25 @@ Public Class NavigationTests
     End Sub
 
     <Fact>
+    Public Sub HoldingThePreviousButtonRepeatsThroughTheNavigationTimer()
+        OnUiThread(Sub()
+                       Dim main As Form1 = NewUser()
+                       For days As Integer = 1 To 4
+                           Write(main, Today.AddDays(-days), "Day", "entry " & days)
+                       Next
+                       main.DiaryCal.SetDate(Today)
+                       main.btnPBlog.Focus()
+                       Raise(main.btnPBlog, "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                       Dim held As Date = Date.Now.AddMilliseconds(700)
+                       While Date.Now < held
+                           Application.DoEvents()
+                       End While
+                       Raise(main.btnPBlog, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+                       Assert.True(main.DiaryCal.SelectionStart <= Today.AddDays(-2), main.DiaryCal.SelectionStart.ToString())
+                   End Sub)
+    End Sub
+
+    <Fact>
     Public Sub DeleteBlogRemovesTheEntryItsPicturesAndItsBoldDateAndKeepsRowidsUnbroken()
         OnUiThread(Sub()
                        Dim main As Form1 = NewUser()
