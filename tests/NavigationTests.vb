@@ -79,6 +79,7 @@ Public Class NavigationTests
     Public Sub SwitchModeMaximizesThePageAndNavigationShowsOnlyInThatMode()
         OnUiThread(Sub()
                        Dim main As Form1 = NewUser()
+                       Dim page As Rectangle = main.txtBlog.Bounds
                        main.menuNavBtns.PerformClick()
                        Assert.False(main.navPanel.Visible)
                        main.ModeToolStripMenuItem.PerformClick()
@@ -89,7 +90,7 @@ Public Class NavigationTests
                        main.ppmenuSwitchMode.PerformClick()
                        Assert.False(main.ModeToolStripMenuItem.Checked)
                        Assert.False(main.navPanel.Visible)
-                       Assert.Equal(237, main.txtBlog.Top)
+                       Assert.Equal(page, main.txtBlog.Bounds)
                    End Sub)
     End Sub
 
