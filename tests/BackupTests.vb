@@ -17,12 +17,12 @@ Public Class BackupTests
         Return main
     End Function
 
-    Private Shared Sub Backup(ByVal main As Form1, ByVal file As String, ByVal password As String)
+    Friend Shared Sub Backup(ByVal main As Form1, ByVal file As String, ByVal password As String)
         Dim said As List(Of String) = Answer(Sub() main.BackupToolStripMenuItem.PerformClick(), ChooseFile(file), TypePasswords(password, password), "OK")
         Assert.StartsWith("Backup complete.", said(2))
     End Sub
 
-    Private Shared Function Restore(ByVal main As Form1, ByVal file As String, ByVal password As String) As String
+    Friend Shared Function Restore(ByVal main As Form1, ByVal file As String, ByVal password As String) As String
         Return Answer(Sub() main.RestoreToolStripMenuItem.PerformClick(), "Yes", ChooseFile(file), TypePasswords("", password), "OK")(3)
     End Function
 

@@ -6,14 +6,6 @@ Public Class BlogImageTests
 
     Private Shared ReadOnly First As Date = #2/10/2026#, Second As Date = #2/11/2026#
 
-    Private Shared Function Picture(ByVal name As String) As String
-        Dim file As String = Path.Combine(Path.GetTempPath(), name)
-        Using image As New Bitmap(8, 8)
-            image.Save(file, Imaging.ImageFormat.Png)
-        End Using
-        Return file
-    End Function
-
     Private Shared Sub InsertImage(ByVal main As Form1, ByVal day As Date, ByVal caret As Integer, ByVal file As String)
         main.DiaryCal.SetDate(day)
         main.txtBlog.Select(caret, 0)
@@ -29,7 +21,7 @@ Public Class BlogImageTests
         OnUiThread(Sub()
                        Dim main As Form1 = NewUser()
                        Write(main, First, "Pictures", "Hello world")
-                       Dim file As String = Picture("first.png")
+                       Dim file As String = Picture(8, 8)
                        InsertImage(main, First, 5, file)
                        Assert.Equal({First.ToString("d"), "5", file}, CType(Rows("select blog_date, cursor_position, filename from blog_images").Single(), Object()).Select(Function(v) v.ToString()))
                        Dim page As String = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "myLife.html")
@@ -46,9 +38,9 @@ Public Class BlogImageTests
                        Dim main As Form1 = NewUser()
                        Write(main, First, "One", "first page")
                        Write(main, Second, "Two", "second page")
-                       InsertImage(main, First, 0, Picture("a.png"))
-                       InsertImage(main, Second, 3, Picture("b.png"))
-                       InsertImage(main, First, 5, Picture("c.png"))
+                       InsertImage(main, First, 0, Picture(8, 8))
+                       InsertImage(main, Second, 3, Picture(9, 9))
+                       InsertImage(main, First, 5, Picture(10, 10))
                        main.DiaryCal.SetDate(First)
                        Answer(Sub() main.CurrentBlogToolStripMenuItem.PerformClick(), "Yes")
                        Assert.Equal({"1", Second.ToString("d")}, CType(Rows("select rowid, blog_date from blog_images").Single(), Object()).Select(Function(v) v.ToString()))
@@ -64,22 +56,22 @@ Public Class BlogImageTests
                        Dim main As Form1 = NewUser()
                        Write(main, First, "One", "first page")
                        Write(main, Second, "Two", "second page")
-                       InsertImage(main, First, 1, Picture("a.png"))
-                       InsertImage(main, Second, 2, Picture("b.png"))
+                       InsertImage(main, First, 1, Picture(8, 8))
+                       InsertImage(main, Second, 2, Picture(9, 9))
                        Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "myDiary-images")).FullName
                        Dim backups As String() = {Path.Combine(folder, "one.myd"), Path.Combine(folder, "two.myd")}
                        For Each file As String In backups
                            If IO.File.Exists(file) Then IO.File.Delete(file)
                        Next
-                       Answer(Sub() main.BackupToolStripMenuItem.PerformClick(), ChooseFile(backups(0)), TypePasswords("", ""), "OK")
-                       Answer(Sub() main.RestoreToolStripMenuItem.PerformClick(), "Yes", ChooseFile(backups(0)), TypePasswords("", ""), "OK")
-                       Answer(Sub() main.BackupToolStripMenuItem.PerformClick(), ChooseFile(backups(1)), TypePasswords("", ""), "OK")
+                       BackupTests.Backup(main, backups(0), "")
+                       BackupTests.Restore(main, backups(0), "")
+                       BackupTests.Backup(main, backups(1), "")
                        Dim copy As New DatabaseConnection(backups(1), "")
                        Assert.Equal({First.ToString("d") & " 1", Second.ToString("d") & " 2"},
                                     copy.getRows("select blog_date, cursor_position from bk_Images").Select(Function(r) r(0) & " " & r(1).ToString()).OrderBy(Function(r) r))
                        Answer(Sub() main.DeleteAllBlogsToolStripMenuItem.PerformClick(), "Yes")
                        Assert.Empty(Rows("select * from blog_images"))
-                       Answer(Sub() main.RestoreToolStripMenuItem.PerformClick(), "Yes", ChooseFile(backups(1)), TypePasswords("", ""), "OK")
+                       Assert.StartsWith("Restore completed successfully!", BackupTests.Restore(main, backups(1), ""))
                        Assert.Equal(2, Rows("select * from blog_images").Length)
                    End Sub)
     End Sub

@@ -159,6 +159,20 @@ Friend Module Diary
         Return Start()
     End Function
 
+    'A picture file of that size, with padding bytes after it
+    Function Picture(ByVal width As Integer, ByVal height As Integer, Optional ByVal padding As Integer = 0) As String
+        Dim file As String = Path.Combine(Path.GetTempPath(), String.Format("cap{0}x{1}+{2}.png", width, height, padding))
+        Using image As New Bitmap(width, height)
+            image.Save(file, Imaging.ImageFormat.Png)
+        End Using
+        If padding > 0 Then
+            Using stream As New FileStream(file, FileMode.Append)
+                stream.Write(New Byte(padding - 1) {}, 0, padding)
+            End Using
+        End If
+        Return file
+    End Function
+
     'Picks a date on the calendar, then writes the entry and leaves the page, as a user does
     Sub Write(ByVal main As Form1, ByVal day As Date, ByVal title As String, ByVal text As String)
         main.DiaryCal.SetDate(day)

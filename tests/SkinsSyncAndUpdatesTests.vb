@@ -4,19 +4,6 @@ Imports myDiary
 <Collection("diary")>
 Public Class SkinsSyncAndUpdatesTests
 
-    Private Shared Function Picture(ByVal width As Integer, ByVal height As Integer, Optional ByVal padding As Integer = 0) As String
-        Dim file As String = Path.Combine(Path.GetTempPath(), String.Format("cap{0}x{1}+{2}.png", width, height, padding))
-        Using image As New Bitmap(width, height)
-            image.Save(file, Imaging.ImageFormat.Png)
-        End Using
-        If padding > 0 Then
-            Using stream As New FileStream(file, FileMode.Append)
-                stream.Write(New Byte(padding - 1) {}, 0, padding)
-            End Using
-        End If
-        Return file
-    End Function
-
     <Fact>
     Public Sub AFaceCapAndWallpaperPickedBeforeLoginAreShownAtTheNextStart()
         OnUiThread(Sub()
