@@ -57,6 +57,8 @@ Partial Public Class Form1
                 Me.txtBlog.ScrollToCaret()
             End If
         End If
+        'Mono keeps the undo history when Text is set, so Undo would replay another date's typing here
+        txtBlog.ClearUndo()
         'assume fonts have persisted
         Me.txtBlog.Refresh()
         'Exact diff. calc in Calculator form. Run new calc on DateChanged

@@ -125,6 +125,14 @@ Friend Module Ui
         End While
         handler.Invoke(target, {args})
     End Sub
+
+    'Types text into a control at its caret, one character message at a time, as the keyboard does
+    Sub Type(ByVal target As Control, ByVal text As String)
+        Dim windowProcedure As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+        For Each character As Char In text
+            windowProcedure.Invoke(target, {Message.Create(target.Handle, &H102, New IntPtr(AscW(character)), IntPtr.Zero)})
+        Next
+    End Sub
 End Module
 
 'The diary's data folder as the program names it (MONO_IOMAP=all turns its backslashes into /)

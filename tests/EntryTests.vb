@@ -31,15 +31,20 @@ Public Class EntryTests
     End Sub
 
     <Fact>
-    Public Sub UndoBecomesAvailableAfterAnEditButNotAfterLoadingADate()
+    Public Sub UndoBecomesAvailableAfterAnEditButNotAfterLoadingADateAndTakesBackOnlyThatDatesTyping()
         OnUiThread(Sub()
                        Dim main As Form1 = NewUser()
+                       Write(main, Today.AddDays(-5), "Two", "second text")
                        Write(main, Today.AddDays(-2), "One", "first text")
                        main.DiaryCal.SetDate(Today.AddDays(-2))
                        Assert.False(main.UndoToolStripMenuItem.Enabled)
-                       Raise(main.txtBlog, "KeyPress", New KeyPressEventArgs("!"c))
-                       main.txtBlog.AppendText("!")
+                       Type(main.txtBlog, "!")
                        Assert.True(main.UndoToolStripMenuItem.Enabled)
+                       'Undo takes back only the typing on the date shown
+                       main.DiaryCal.SetDate(Today.AddDays(-5))
+                       Type(main.txtBlog, "Cold. ")
+                       main.UndoToolStripMenuItem.PerformClick()
+                       Assert.Equal("second text", main.txtBlog.Text)
                    End Sub)
     End Sub
 

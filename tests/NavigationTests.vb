@@ -22,8 +22,19 @@ Public Class NavigationTests
                        Assert.Equal(first, main.DiaryCal.SelectionStart)
                        main.NavPrevBlog.PerformClick()
                        Assert.Equal(first, main.DiaryCal.SelectionStart)
+                       'Typing is kept when a menu moves the date or reads the page again
+                       main.txtBlog.AppendText(" more")
+                       main.NavNextBlog.PerformClick()
+                       main.NavPrevBlog.PerformClick()
+                       Assert.Equal("one more", main.txtBlog.Text)
+                       main.txtBlog.AppendText("!")
+                       main.RefreshCalendarToolStripMenuItem.PerformClick()
+                       Assert.Equal("one more!", main.txtBlog.Text)
+                       main.txtBlog.AppendText("?")
                        main.TodayToolStripMenuItem.PerformClick()
                        Assert.Equal(Today, main.DiaryCal.SelectionStart)
+                       main.DiaryCal.SetDate(first)
+                       Assert.Equal("one more!?", main.txtBlog.Text)
                    End Sub)
     End Sub
 
@@ -76,7 +87,7 @@ Public Class NavigationTests
     End Sub
 
     <Fact>
-    Public Sub SwitchModeMaximizesThePageAndNavigationShowsOnlyInThatMode()
+    Public Sub SwitchModeMaximizesThePageNavigationShowsOnlyInThatModeAndLockStillCoversThePage()
         OnUiThread(Sub()
                        Dim main As Form1 = NewUser()
                        Dim page As Rectangle = main.txtBlog.Bounds
@@ -91,6 +102,10 @@ Public Class NavigationTests
                        Assert.False(main.ModeToolStripMenuItem.Checked)
                        Assert.False(main.navPanel.Visible)
                        Assert.Equal(page, main.txtBlog.Bounds)
+                       main.LockToolStripMenuItem.PerformClick()
+                       For Each part As Control In {main.txtTitle, main.txtBlog, main.navPanel}
+                           Assert.True(main.Controls.GetChildIndex(main.PsswdPanel) < main.Controls.GetChildIndex(part), part.Name & " stands above the password panel")
+                       Next
                    End Sub)
     End Sub
 
