@@ -3,7 +3,7 @@ Partial Public Class Form1
 
     Public Sub transfertoDB()
         Loader.initProg.Minimum = 0
-        Loader.initProg.Maximum = My.Computer.FileSystem.GetFiles(blogsPath).Count
+        If My.Computer.FileSystem.DirectoryExists(blogsPath) Then Loader.initProg.Maximum = My.Computer.FileSystem.GetFiles(blogsPath).Count
         Loader.initProg.Value = 0
         Try
             Dim r As IO.StreamReader = IO.File.OpenText(dataPath + "\UserData.dat")
@@ -39,7 +39,7 @@ Partial Public Class Form1
             End Try
         End If
 
-        If settingsArray.Count > 0 Then
+        If settingsArray(0) IsNot Nothing Then
             db.execute(String.Format("insert into Settings(font_name, font_size, future_dates, sync_on_exit) " + _
                                "values ('{0}', '{1}', '{2}', '{3}')", _
                                settingsArray(0).Replace("'", "''"), _
@@ -66,7 +66,7 @@ Partial Public Class Form1
                             If entryString.StartsWith(vbNewLine) Then
                                 entryString = entryString.Substring(2)
                             ElseIf entryString.StartsWith(" ") Then
-                                entryString = entryString.Substring(2)
+                                entryString = entryString.Substring(1)
                             End If
                         Loop
                     Else
@@ -242,7 +242,7 @@ Partial Public Class Form1
     End Sub
 
     Public Sub refreshCal()
-        DiaryCal.BoldedDates = New DateTime(1) {}
+        DiaryCal.BoldedDates = New DateTime() {}
     End Sub
 
 

@@ -117,6 +117,7 @@ Partial Public Class Form1
                     MessageBox.Show("Sorry, couldn't set custom Face Cap.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             End If
+            img.Dispose()
         End If
     End Sub
 
@@ -238,7 +239,8 @@ Partial Public Class Form1
         Else
             startPos = txtBlog.SelectionStart + txtBlog.SelectionLength
         End If
-        txtBlog.Text = txtBlog.Text.Insert(startPos, TimeOfDay)
+        txtBlog.Select(startPos, 0)
+        txtBlog.SelectedText = TimeOfDay
         'place the caret after the inserted time and focus on txtBlog
         txtBlog.SelectionStart = startPos + TimeOfDay.ToString.Length - (TimeOfDay.ToString.Split(" "c)(0).Length + 1)
         txtBlog.Focus()
@@ -494,10 +496,11 @@ Partial Public Class Form1
 
 
         'finally backup all
+        Dim backupConn As DatabaseConnection = Nothing
         Try 'create backup file with SQL tables and close 
             ' The backup is opened by file name only. This works because CurrentDirectory was set
             ' to the chosen file's folder just above, so the name resolves there.
-            Dim backupConn As New DatabaseConnection(My.Computer.FileSystem.GetName(saveCopy.FileName), psswd)
+            backupConn = New DatabaseConnection(My.Computer.FileSystem.GetName(saveCopy.FileName), psswd)
             backupConn.execute("CREATE TABLE bk_Blogs(Date_Created TEXT, Title TEXT, Entry TEXT, Last_Modified TEXT)")
             backupConn.execute("CREATE TABLE bk_Images(Blog_Date TEXT, Cursor_Position INTEGER, Filename TEXT)")
 
@@ -560,6 +563,9 @@ Partial Public Class Form1
             backupConn.Connection.Dispose()
 
         Catch ex As Exception
+            Loader.Dispose()
+            If backupConn IsNot Nothing Then backupConn.Connection.Dispose()
+            My.Computer.FileSystem.CurrentDirectory = dataPath
             MsgBox("Unable to create backup." & vbCrLf & _
                    "Please check read/write priviledges to the selected path or file and try again.", MsgBoxStyle.Critical)
             Exit Sub

@@ -32,8 +32,9 @@ Partial Public Class Form1
                 Dim numB As Integer
                 Dim d As String
                 Dim i_count As Integer
+                Dim dbr As DatabaseConnection = Nothing
                 Try
-                    Dim dbr As New DatabaseConnection(newD.FileName, Bkpsswd)
+                    dbr = New DatabaseConnection(newD.FileName, Bkpsswd)
                     numB = dbr.getSingleRecord("select count(*) from bk_blogs")
                     Dim rows(0) As Object
                     Loader.Show()
@@ -95,6 +96,7 @@ Partial Public Class Form1
                     'b. isn't encrypted.
                     'c. is a correct myd file, encrypted, and the passphrase is wrong.
                     Loader.Dispose()
+                    If dbr IsNot Nothing Then dbr.Connection.Dispose()
                     MsgBox("Unable to restore blogs. " & vbNewLine & _
                            "note: The selected file is either an invalid backup file or is password-protected.", MsgBoxStyle.Critical)
                     Exit Sub

@@ -73,6 +73,8 @@ Public Class Sync
         End If
 
             lblSync.Text = "Synchronizing..."
+            'The Windows folder is gone once the old blogs have moved into the database; step 2 fills it again
+            My.Computer.FileSystem.CreateDirectory(gsLinuxDir)
 #Region "COPY NEW BLOGS WIN>LIN"
 
             appendInfo("STEP 1 >> Copying new blogs from Windows to Linux")

@@ -69,6 +69,15 @@ Public Class EntryTests
                        main.txtBlog.Select(0, 0)
                        main.InsertTimeToolStripMenuItem.PerformClick()
                        Assert.Matches("^\d{1,2}:\d\d:\d\d", main.txtBlog.Text)
+                       'The time goes in without undoing the page's formatting
+                       Dim world As Integer = main.txtBlog.Text.IndexOf("world")
+                       main.txtBlog.Select(world, 5)
+                       main.txtBlog.SelectionFont = New Font(main.txtBlog.Font, FontStyle.Bold)
+                       main.txtBlog.Select(world + 5, 0)
+                       main.InsertTimeToolStripMenuItem.PerformClick()
+                       Assert.Matches("world\d{1,2}:\d\d:\d\dhello", main.txtBlog.Text)
+                       main.txtBlog.Select(world, 5)
+                       Assert.True(main.txtBlog.SelectionFont.Bold)
                    End Sub)
     End Sub
 

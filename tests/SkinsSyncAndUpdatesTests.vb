@@ -106,19 +106,30 @@ Public Class SkinsSyncAndUpdatesTests
     End Sub
 
     <Fact>
-    Public Sub SyncWithoutALinuxHomeFolderSaysSoAndShowsRetry()
+    Public Sub SyncWithoutALinuxHomeFolderSaysSoAndRetryCopiesIntoAWindowsFolderThatIsNotThereYet()
+        Dim linux As String = "/home/mydiary-sync-test/myDiary/Blogs"
+        Try
         OnUiThread(Sub()
                        Dim main As Form1 = NewUser()
                        Dim retryShown As Boolean
                        Dim start As Action(Of Form) = Sub(sync) Click(sync, "Start")
-                       Dim close As Action(Of Form) = Sub(sync)
+                       Dim retry As Action(Of Form) = Sub(sync)
                                                           retryShown = CType(sync, Sync).btnSyncRetry.Visible
-                                                          Click(sync, "Close")
+                                                          File.WriteAllText(Directory.CreateDirectory(linux).FullName & "/03_04_2011.dat", "linux only")
+                                                          Try
+                                                              Click(sync, "Retry")
+                                                          Finally
+                                                              Click(sync, "Close")
+                                                          End Try
                                                       End Sub
-                       Dim said As List(Of String) = Answer(Sub() main.SyncNowToolStripMenuItem.PerformClick(), start, "OK", close)
+                       Dim said As List(Of String) = Answer(Sub() main.SyncNowToolStripMenuItem.PerformClick(), start, "OK", retry)
                        Assert.Equal("Unable to communicate with Linux volume.", said(1))
                        Assert.True(retryShown)
+                       Assert.Equal("linux only", File.ReadAllText(DataFolder & "/C:/myDiary/Blogs/03_04_2011.dat"))
                    End Sub)
+        Finally
+            Directory.Delete("/home/mydiary-sync-test", True)
+        End Try
     End Sub
 
     <Fact>
@@ -131,6 +142,7 @@ Public Class SkinsSyncAndUpdatesTests
                        File.WriteAllText(blogs & "/Settings.dat", oldVersion.Encrypt("DejaVu Serif|10|Checked|Unchecked"))
                        File.WriteAllText(blogs & "/12_25_2010.blg", oldVersion.Encrypt(":title::{Xmas}" & vbLf & "Snow, ""white"" snow"))
                        File.WriteAllText(blogs & "/11_02_2010.blg", oldVersion.Encrypt("A day with no title"))
+                       Dim oldPassword As String = oldVersion.Encrypt("oldpw")
                        oldVersion.Dispose()
                        Dim main As Form1 = Start()
                        Login(main, "oldpw")
@@ -145,6 +157,14 @@ Public Class SkinsSyncAndUpdatesTests
                        Assert.Equal("No Title", main.txtTitle.Text)
                        Assert.Equal("A day with no title", main.txtBlog.Text)
                        Assert.False(Directory.Exists(blogs))
+                       'Only the password in the Data folder, with no Blogs folder and no Settings.dat
+                       Answer(Sub() main.ExitToolStripMenuItem.PerformClick(), "Yes")
+                       Directory.Delete("/myDiary", True)
+                       File.WriteAllText(Directory.CreateDirectory(DataFolder).FullName & "/UserData.dat", oldPassword)
+                       Answer(Sub() main = Start())
+                       Login(main, "oldpw")
+                       Assert.Equal("Verified!", main.lblPsswdIntro.Text)
+                       Assert.Empty(main.DiaryCal.BoldedDates)
                    End Sub)
     End Sub
 End Class
