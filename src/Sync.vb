@@ -30,9 +30,9 @@ Public Class Sync
         Dim gsBlogFolder As String = "" 'Where data files will be stored on each platform
         Dim gsFileName As String 'Blog filename
         Dim gsDisplayName As String 'Readable version of 'full string' name
-        Dim gsLinuxDir As String = "C:\myDiary\Blogs"
+        Dim gsWindowsDir As String = "C:\myDiary\Blogs"
         'Made full here, as CombinePath below does on Windows but Mono's My.Computer.FileSystem does not
-        gsLinuxDir = IO.Path.GetFullPath(gsLinuxDir)
+        gsWindowsDir = IO.Path.GetFullPath(gsWindowsDir)
         Dim gsSource As String 'Place to copy from
         Dim gsDestn As String 'Place to copy to
         Dim giCount As Integer 'How many files are different
@@ -74,12 +74,12 @@ Public Class Sync
 
             lblSync.Text = "Synchronizing..."
             'The Windows folder is gone once the old blogs have moved into the database; step 2 fills it again
-            My.Computer.FileSystem.CreateDirectory(gsLinuxDir)
+            My.Computer.FileSystem.CreateDirectory(gsWindowsDir)
 #Region "COPY NEW BLOGS WIN>LIN"
 
             appendInfo("STEP 1 >> Copying new blogs from Windows to Linux")
             appendInfo("=======================================================")
-            For Each foundFile As String In My.Computer.FileSystem.GetFiles(gsLinuxDir)
+            For Each foundFile As String In My.Computer.FileSystem.GetFiles(gsWindowsDir)
                 ' The match is on a substring of the full path, so any path containing either name
                 ' is skipped.
                 If foundFile.Contains("UserData.dat") Or foundFile.Contains("Settings.dat") Then 'Ignore core data files
@@ -122,12 +122,12 @@ Public Class Sync
                 Else
                     gsFileName = My.Computer.FileSystem.GetName(foundFile)
                     'Check if file exists in both directories
-                    If Not My.Computer.FileSystem.FileExists(My.Computer.FileSystem.CombinePath(gsLinuxDir, gsFileName)) Then 'Blog does not exist in that folder
+                    If Not My.Computer.FileSystem.FileExists(My.Computer.FileSystem.CombinePath(gsWindowsDir, gsFileName)) Then 'Blog does not exist in that folder
                         gsDisplayName = gsFileName.Replace("_", "/")
                         gsDisplayName = gsDisplayName.Replace(".dat", "")
                         appendInfo("<- " + gsDisplayName)
                         gsSource = foundFile
-                        gsDestn = My.Computer.FileSystem.CombinePath(gsLinuxDir, gsFileName)
+                        gsDestn = My.Computer.FileSystem.CombinePath(gsWindowsDir, gsFileName)
                         Try
                             My.Computer.FileSystem.CopyFile(gsSource, gsDestn, True)
                             giCount += 1
@@ -147,7 +147,7 @@ Public Class Sync
 #Region "COPY UPDATED BLOGS"
             appendInfo("")
             appendInfo("STEP 3 >> Updating outdated blogs...")
-            For Each foundFile As String In My.Computer.FileSystem.GetFiles(gsLinuxDir)
+            For Each foundFile As String In My.Computer.FileSystem.GetFiles(gsWindowsDir)
                 If foundFile.Contains("UserData.dat") Or foundFile.Contains("Settings.dat") Then 'Ignore core data files
                 Else
                     fiSource = My.Computer.FileSystem.GetFileInfo(foundFile)
