@@ -129,15 +129,14 @@ Partial Public Class Form1
             End If
 
             If CInt(db.getSingleRecord("select count(*) from blog_images where blog_date = '" + lblDate.Text + "'")) > 0 Then      'Record and synch the cursor_pos of image files
-                Dim rectifier As Object()
-                Dim collection As Integer
-                ReDim rectifier(0)
-                rectifier = db.getRows("select cursor_position, filename, rowid from blog_images where blog_date = '" + lblDate.Text + "' order by cursor_position asc")
+                Dim imageRows As Object()
+                Dim imageIndex As Integer
+                imageRows = db.getRows("select cursor_position, filename, rowid from blog_images where blog_date = '" + lblDate.Text + "' order by cursor_position asc")
                 ' The selection is saved here because the loop below overwrites it; it is put back
                 ' afterwards.
                 Dim org_pos As Integer = txtBlog.SelectionStart
                 Dim org_len As Integer = txtBlog.SelectionLength
-                collection = 0
+                imageIndex = 0
                 ' Cleared while the loop moves the selection and set back to True once the user's
                 ' selection is restored.
                 apply_selchanged = False
@@ -151,10 +150,10 @@ Partial Public Class Form1
                         ' cursor_position order. Only rows whose position moved are rewritten,
                         ' e.g. typing three characters before an image stored at 12 rewrites that
                         ' row to 15.
-                        If rectifier(collection)(0) <> cur Then
-                            db.execute("update blog_images set cursor_position = " & cur & " where rowid = " & rectifier(collection)(2))
+                        If imageRows(imageIndex)(0) <> cur Then
+                            db.execute("update blog_images set cursor_position = " & cur & " where rowid = " & imageRows(imageIndex)(2))
                         End If
-                        collection += 1                                                                     'Keep track of which image we're uptp
+                        imageIndex += 1                                                                     'Keep track of which image we're up to
                     End If
                 Next
                 txtBlog.Select(org_pos, org_len)
