@@ -215,9 +215,7 @@ Partial Public Class Form1
 
     'converts a date string to date datatype
     Public Function ConvStrToDate(ByVal dateString As String)
-        Dim convdate As Date = Convert.ToDateTime(dateString)
-        convdate = CDate(dateString).Date
-        Return convdate
+        Return CDate(dateString).Date
     End Function
 
 
@@ -448,7 +446,7 @@ Partial Public Class Form1
 
                     If contents.ToLower.Contains(found.ToLower) Then
                         numOfMatches = 1
-                        DiaryCal.AddBoldedDate(CDate(ConvStrToDate(lblDate.Text)))
+                        DiaryCal.AddBoldedDate(ConvStrToDate(lblDate.Text))
                     Else
                         numOfMatches = 0
                     End If
@@ -462,7 +460,7 @@ Partial Public Class Form1
                         db.getMultiRecord("select date_created, entry from Search_Table where rowid = " & i, data)
                         Try
                             If data(1).ToLower.Contains(found.ToLower) Then
-                                DiaryCal.AddBoldedDate(CDate(ConvStrToDate(data(0).ToString)))
+                                DiaryCal.AddBoldedDate(ConvStrToDate(data(0).ToString))
                                 numOfMatches += 1
                                 data(1) = ""
                             End If
@@ -480,7 +478,7 @@ Partial Public Class Form1
                         db.getMultiRecord("select date_created, entry from Search_Table where rowid = " & i, data)
                         Try
                             If data(1).ToLower.Contains(found.ToLower) Then
-                                DiaryCal.AddBoldedDate(CDate(ConvStrToDate(data(0).ToString)))
+                                DiaryCal.AddBoldedDate(ConvStrToDate(data(0).ToString))
                                 numOfMatches += 1
                                 data(1) = ""
                             End If
@@ -494,7 +492,7 @@ Partial Public Class Form1
                         db.getMultiRecord("select date_created, title from blogs where rowid = " & i, data_title)
                         Try
                             If data_title(1).ToLower.Contains(found.ToLower) Then
-                                DiaryCal.AddBoldedDate(CDate(ConvStrToDate(data_title(0).ToString)))
+                                DiaryCal.AddBoldedDate(ConvStrToDate(data_title(0).ToString))
                                 numOfMatches += 1
                                 data_title(1) = ""
                             End If
@@ -508,7 +506,7 @@ Partial Public Class Form1
                         db.getMultiRecord("select date_created, entry from blogs where rowid = " & i, data)
                         Try
                             If data(1).ToLower.Contains(found.ToLower) Then
-                                DiaryCal.AddBoldedDate(CDate(ConvStrToDate(data(0).ToString)))
+                                DiaryCal.AddBoldedDate(ConvStrToDate(data(0).ToString))
                                 numOfMatches += 1
                                 data(1) = ""
                             End If
