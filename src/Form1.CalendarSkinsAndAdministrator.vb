@@ -293,7 +293,7 @@ Partial Public Class Form1
         LoadBoldDates()
 
         ModeToolStripMenuItem.Checked = False
-        findDialog.txtSearchOpts.SelectedIndex = 3 'set default to Tags
+        findDialog.txtSearchOpts.SelectedIndex = 3 'set default to All Blogs
         FontMod_hide()
         'set stored font setting from settings.dat
         Try

@@ -253,7 +253,7 @@ Partial Public Class Form1
         'have been found (i.e., string "The" in "There are the things")
 
         'Variables used with the Find method
-        Dim lngPostion As Integer
+        Dim lngPosition As Integer
         Dim lngCount As Integer = 0
         Dim lngOrgStart As Integer
         Dim lngOrgLength As Integer
@@ -272,12 +272,12 @@ Partial Public Class Form1
         lngOrgLength = prtbName.SelectionLength
 
         'Loop until no more of the search string in pstrWord is found
-        lngPostion = InStr(prtbName.Text.ToLower, pstrWord.ToLower,
+        lngPosition = InStr(prtbName.Text.ToLower, pstrWord.ToLower,
                                         CompareMethod.Binary) - 1
 
         If InStr(prtbName.Text.ToLower, pstrWord.ToLower,
                                         CompareMethod.Binary) = 0 Then
-            lngPostion = prtbName.Find(pstrWord, lngPostion + pstrWord.Length, _
+            lngPosition = prtbName.Find(pstrWord, lngPosition + pstrWord.Length, _
               RichTextBoxFinds.None)
             lastWord = False
         Else
@@ -294,27 +294,27 @@ Partial Public Class Form1
         If lastWord = False Then
             Do
                 lngCount += 1
-                If lngPostion <> -1 Then
-                    prtbName.Select(lngPostion, pstrWord.Length)
+                If lngPosition <> -1 Then
+                    prtbName.Select(lngPosition, pstrWord.Length)
                 End If
 
                 prtbName.SelectionBackColor = Color.LightBlue
 
                 ' Increment the search starting position
-                lngPostion = prtbName.Find(pstrWord,
-                        lngPostion + pstrWord.Length, _
+                lngPosition = prtbName.Find(pstrWord,
+                        lngPosition + pstrWord.Length, _
                         RichTextBoxFinds.NoHighlight)
 
                 'if search reaches the last word repeated more than once
-                If lngPostion = prtbName.Text.Length - pstrWord.Length Then
-                    prtbName.Select(lngPostion, pstrWord.Length)
+                If lngPosition = prtbName.Text.Length - pstrWord.Length Then
+                    prtbName.Select(lngPosition, pstrWord.Length)
                     prtbName.SelectionBackColor =
                     Color.LightBlue
                     lngCount += 1
                     Exit Do
                 End If
 
-            Loop Until lngPostion <= 0
+            Loop Until lngPosition <= 0
 
         End If
         prtbName.ScrollToCaret()
