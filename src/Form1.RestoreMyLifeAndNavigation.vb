@@ -36,7 +36,7 @@ Partial Public Class Form1
                 Try
                     dbr = New DatabaseConnection(newD.FileName, Bkpsswd)
                     numB = dbr.getSingleRecord("select count(*) from bk_blogs")
-                    Dim rows(0) As Object
+                    Dim rows As Object()
                     Loader.Show()
                     Loader.lblIntro.Text = "Restore in progress... "
                     Loader.Refresh()
@@ -209,7 +209,7 @@ Partial Public Class Form1
                     Dim Blog As String
                     Dim title As String
 
-                    Dim rows(0) As Object
+                    Dim rows As Object()
                     Dim tracker As Integer = 0
 
                     Using newfile As New StreamWriter(fd.SelectedPath & "\myLife.html")
